@@ -55,7 +55,7 @@ Public Class EntryTests
         TestDb.Seed()
         Using entry As New GKS0020
             entry.LoadData()
-            Assert.Equal(3, entry.Table.Rows.Count)
+            Assert.Equal(4, entry.Table.Rows.Count)
             entry.Table.Rows.Add(Nothing, #2026-04-05#, 11, "前払", 300, 0)
             entry.Table.Rows(0)("摘要") = "四月会費"
             entry.Table.Rows(1).Delete()
@@ -63,7 +63,7 @@ Public Class EntryTests
         End Using
         Using entry As New GKS0020
             entry.LoadData()
-            Assert.Equal({"前払", "四月会費", "寄付金"}, entry.Table.Rows.Cast(Of DataRow)().Select(Function(r) r("摘要")))
+            Assert.Equal({"前払", "四月会費", "寄付金", "八月分"}, entry.Table.Rows.Cast(Of DataRow)().Select(Function(r) r("摘要")))
         End Using
     End Sub
 
@@ -79,6 +79,6 @@ Public Class EntryTests
             entry.Table.Rows.Add(Nothing, CDate(day), code, "", amount, 0)
             Assert.Contains(message, entry.Save())
         End Using
-        Assert.Equal(4L, GetTable("SELECT COUNT(*) FROM 現金出納帳明細").Rows(0)(0))
+        Assert.Equal(5L, GetTable("SELECT COUNT(*) FROM 現金出納帳明細").Rows(0)(0))
     End Sub
 End Class
