@@ -7,7 +7,7 @@ Public Class GKS0030
     Public Sub New()
         Text = "現金出納帳"
         Heads = {"日付", "項目名", "摘要", "入金", "出金", "残高"}
-        Widths = {90, 120, 200, 90, 90, 100}
+        Widths = {100, 100, 150, 85, 85, 95}
     End Sub
 
     Protected Overrides Sub MakeLines(ByVal dateFrom As Date, ByVal dateTo As Date)

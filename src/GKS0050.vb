@@ -7,7 +7,7 @@ Public Class GKS0050
     Public Sub New()
         Text = "項目別明細書"
         Heads = {"項目名", "日付", "摘要", "入金", "出金"}
-        Widths = {130, 90, 220, 100, 100}
+        Widths = {110, 100, 180, 110, 110}
     End Sub
 
     Protected Overrides Sub MakeLines(ByVal dateFrom As Date, ByVal dateTo As Date)

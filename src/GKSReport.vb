@@ -49,6 +49,15 @@ Public Class GKSReport(Of T As {Form, New})
         Dim msg As String = Prepare()
         If msg <> "" Then Return msg
         Using dlg As New PrintPreviewDialog With {.Document = Document}
+            ' Mono's preview prints nothing from its print button (Tag 0): print to the printer here.
+            For Each bar As ToolBar In dlg.Controls.OfType(Of ToolBar)()
+                AddHandler bar.ButtonClick, Sub(s, e)
+                                                If Equals(e.Button.Tag, 0) Then
+                                                    Document.PrintController = New StandardPrintController
+                                                    Document.Print()
+                                                End If
+                                            End Sub
+            Next
             dlg.ShowDialog()
         End Using
         Return ""
@@ -61,6 +70,11 @@ Public Class GKSReport(Of T As {Form, New})
 
     Private Sub Document_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles Document.PrintPage
         Dim fnt As New Font("ＭＳ ゴシック", 9.0!)
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Not Document.PrintController.IsPreview Then
+            ' Mono's printer takes a unit for a point, not for 1/100 inch: scale, the font kept at 9 points.
+            e.Graphics.ScaleTransform(0.72!, 0.72!)
+            fnt = New Font(fnt.FontFamily, 12.5!)
+        End If
         Dim h As Single = fnt.GetHeight(e.Graphics)
         Dim y As Single = e.MarginBounds.Top
         pPage += 1
@@ -75,12 +89,14 @@ Public Class GKSReport(Of T As {Form, New})
         e.HasMorePages = pLine < Lines.Count
     End Sub
 
-    ' Numbers stand right in their column, text left.
+    ' Numbers stand right in their column, text left. Drawn at a point: Mono's printer draws no text into a rectangle.
     Private Sub DrawLine(ByVal g As Graphics, ByVal fnt As Font, ByVal values As Object(), ByVal x As Single, ByVal y As Single)
         For i As Integer = 0 To values.Length - 1
-            Dim value As Object = values(i)
-            Dim fmt As New StringFormat With {.Alignment = If(TypeOf value Is Decimal, StringAlignment.Far, StringAlignment.Near)}
-            g.DrawString(If(TypeOf value Is Decimal, Format(value, "#,0"), value & ""), fnt, Brushes.Black, New RectangleF(x, y, Widths(i) - 8, fnt.GetHeight(g)), fmt)
+            If TypeOf values(i) Is Decimal Then
+                g.DrawString(Format(values(i), "#,0"), fnt, Brushes.Black, x + Widths(i) - 8, y, New StringFormat With {.Alignment = StringAlignment.Far})
+            Else
+                g.DrawString(values(i) & "", fnt, Brushes.Black, x, y)
+            End If
             x += Widths(i)
         Next
     End Sub
