@@ -10,10 +10,6 @@ Public Class GKS0200
     End Sub
 
     Public Function Export(ByVal path As String) As String
-        Try
-            Return Export明細(path, "m.項目コード")
-        Catch ex As Exception
-            Return ex.Message
-        End Try
+        Return Export明細(path, "m.項目コード")
     End Function
 End Class

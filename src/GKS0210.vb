@@ -10,10 +10,6 @@ Public Class GKS0210
     End Sub
 
     Public Function Export(ByVal path As String) As String
-        Try
-            Return Export明細(path, "k.会計コード")
-        Catch ex As Exception
-            Return ex.Message
-        End Try
+        Return Export明細(path, "k.会計コード")
     End Function
 End Class

@@ -77,10 +77,14 @@ Public Module GKSCommon
 
     ' 明細データ外部出力 and 会計連携データ出力: the current period's 明細 with the columns asked for.
     Public Function Export明細(ByVal path As String, ByVal columns As String) As String
-        Dim tbl As DataTable = GetTable("SELECT DATE_FORMAT(m.日付, '%Y/%m/%d'), " & columns & ", k.項目名, m.摘要, m.入金, m.出金 " _
-            & "FROM 現金出納帳明細 m JOIN 項目マスタ k USING (項目コード) JOIN 基本情報 b " _
-            & "WHERE m.日付 BETWEEN b.期首日 AND b.期末日 ORDER BY m.日付, m.番号")
-        If tbl.Rows.Count = 0 Then Return "当期の明細がありません。"
-        Return WriteCsv(path, From r As DataRow In tbl.Rows Select r.ItemArray)
+        Try
+            Dim tbl As DataTable = GetTable("SELECT DATE_FORMAT(m.日付, '%Y/%m/%d'), " & columns & ", k.項目名, m.摘要, m.入金, m.出金 " _
+                & "FROM 現金出納帳明細 m JOIN 項目マスタ k USING (項目コード) JOIN 基本情報 b " _
+                & "WHERE m.日付 BETWEEN b.期首日 AND b.期末日 ORDER BY m.日付, m.番号")
+            If tbl.Rows.Count = 0 Then Return "当期の明細がありません。"
+            Return WriteCsv(path, From r As DataRow In tbl.Rows Select r.ItemArray)
+        Catch ex As Exception
+            Return ex.Message
+        End Try
     End Function
 End Module

@@ -45,6 +45,7 @@ Public Class GKSGrid(Of T As {Form, New})
     End Function
 
     Public Function Save() As String
+        If Table Is Nothing Then Return LoadData()
         Grid.EndEdit()
         For Each row As DataRow In Table.Rows
             If row.RowState = DataRowState.Added OrElse row.RowState = DataRowState.Modified Then
