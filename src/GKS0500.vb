@@ -10,10 +10,10 @@ Public Class GKS0500
     End Sub
 
     Public Function Save(ByVal path As String) As String
+        Dim csb As New MySqlConnectionStringBuilder(GetConnection().ConnectionString)
         Dim info As New ProcessStartInfo("mysqldump", String.Format("--host=""{0}"" --user=""{1}"" --result-file=""{2}"" ""{3}""",
-            Get_REG("Zendavel", "DBServer"), Get_REG("Zendavel", "DBUser"), path, Get_REG("Zendavel", "DBName"))) With {
-            .UseShellExecute = False, .RedirectStandardError = True, .CreateNoWindow = True}
-        info.EnvironmentVariables("MYSQL_PWD") = Get_REG("Zendavel", "DBPass")
+            csb.Server, csb.UserID, path, csb.Database)) With {.UseShellExecute = False, .RedirectStandardError = True, .CreateNoWindow = True}
+        info.EnvironmentVariables("MYSQL_PWD") = csb.Password
         Try
             Using proc As Process = Process.Start(info)
                 Dim errors As String = proc.StandardError.ReadToEnd()

@@ -7,10 +7,6 @@ Public Class GKS0810
     Public Sub New()
         Text = "項目マスタ入力"
         SelectSQL = "SELECT 項目コード, 項目名, 収支区分, 集約項目コード, 会計コード, 予算額 FROM 項目マスタ ORDER BY 項目コード"
+        NameColumn = "項目名"
     End Sub
-
-    Protected Overrides Function Check(ByVal row As DataRow) As String
-        If Trim(row("項目名") & "") = "" Then Return "項目名を入力してください。"
-        Return ""
-    End Function
 End Class

@@ -7,10 +7,6 @@ Public Class GKS0820
     Public Sub New()
         Text = "集約項目マスタ入力"
         SelectSQL = "SELECT 集約項目コード, 集約項目名 FROM 集約項目マスタ ORDER BY 集約項目コード"
+        NameColumn = "集約項目名"
     End Sub
-
-    Protected Overrides Function Check(ByVal row As DataRow) As String
-        If Trim(row("集約項目名") & "") = "" Then Return "集約項目名を入力してください。"
-        Return ""
-    End Function
 End Class

@@ -8,6 +8,7 @@ Public Class GKSGrid(Of T As {Form, New})
     Public Table As DataTable
     Protected Kihon As DataRow
     Protected SelectSQL As String
+    Protected NameColumn As String
     Private pAdapter As MySqlDataAdapter
 
     Public Sub New()
@@ -18,8 +19,9 @@ Public Class GKSGrid(Of T As {Form, New})
         AddButton("登録", Sub() ShowMsg(Save()))
     End Sub
 
-    ' A row's fault, or "".
+    ' A row's fault, or "": by default an empty NameColumn.
     Protected Overridable Function Check(ByVal row As DataRow) As String
+        If NameColumn <> "" AndAlso Trim(row(NameColumn) & "") = "" Then Return NameColumn & "を入力してください。"
         Return ""
     End Function
 
