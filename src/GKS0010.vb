@@ -111,32 +111,27 @@ Public Class GKS0010
 
 
     Private Sub btnGKS0800_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGKS0800.Click
-        Dim newForm As GKS0800 = New GKS0800
         GKS0800.Instance.Show()
         GKS0800.Instance.Activate()
 
     End Sub
 
     Private Sub btnGKS0810_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGKS0810.Click
-        Dim newForm As GKS0810 = New GKS0810
         GKS0810.Instance.Show()
         GKS0810.Instance.Activate()
     End Sub
 
     Private Sub btnGKS0820_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGKS0820.Click
-        Dim newForm As GKS0820 = New GKS0820
         GKS0820.Instance.Show()
         GKS0820.Instance.Activate()
     End Sub
 
     Private Sub btnGKS0020_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGKS0020.Click
-        Dim newForm As GKS0020 = New GKS0020
         GKS0020.Instance.Show()
         GKS0020.Instance.Activate()
     End Sub
 
     Private Sub btnGKS0030_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGKS0030.Click
-        Dim newForm As GKS0030 = New GKS0030
         GKS0030.Instance.Show()
         GKS0030.Instance.Activate()
     End Sub
@@ -155,19 +150,16 @@ Public Class GKS0010
     End Sub
 
     Private Sub btnGKS0040_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGKS0040.Click
-        Dim newForm As GKS0040 = New GKS0040
         GKS0040.Instance.Show()
         GKS0040.Instance.Activate()
     End Sub
 
     Private Sub btnGKS0050_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGKS0050.Click
-        Dim newForm As GKS0050 = New GKS0050
         GKS0050.Instance.Show()
         GKS0050.Instance.Activate()
     End Sub
 
     Private Sub btnGKS0100_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGKS0100.Click
-        Dim newForm As GKS0100 = New GKS0100
         GKS0100.Instance.Show()
         GKS0100.Instance.Activate()
     End Sub
@@ -181,13 +173,11 @@ Public Class GKS0010
     End Sub
 
     Private Sub btnGKS0200_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGKS0200.Click
-        Dim newForm As GKS0200 = New GKS0200
         GKS0200.Instance.Show()
         GKS0200.Instance.Activate()
     End Sub
 
     Private Sub btnGKS0210_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGKS0210.Click
-        Dim newForm As GKS0210 = New GKS0210
         GKS0210.Instance.Show()
         GKS0210.Instance.Activate()
     End Sub
@@ -199,7 +189,6 @@ Public Class GKS0010
     End Sub
 
     Private Sub btnGKS0110_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGKS0110.Click
-        Dim newForm As GKS0110 = New GKS0110
         GKS0110.Instance.Show()
         GKS0110.Instance.Activate()
     End Sub
